@@ -8,7 +8,7 @@ Class FTPStub
             Dim myFTP As New EnterpriseDT.Net.Ftp.FTPConnection()
 
             With myFTP
-                .ServerAddress = "203.0.113.10"
+                .ServerAddress = My.Settings.ServerAddress
                 .ConnectMode = EnterpriseDT.Net.Ftp.FTPConnectMode.ACTIVE
                 .UserName = "YOUR_FTP_USER"
                 .Password = "YOUR_FTP_PASSWORD"
