@@ -4,7 +4,6 @@ Namespace EnterpriseDT.Net.Ftp
 
     Public Enum FTPConnectMode
         ACTIVE
-        PASV
     End Enum
 
     Public Class FTPConnection
