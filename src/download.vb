@@ -42,7 +42,7 @@ Public Class Download
             Try
                 Dim unzip As C1ZipUtil
                 unzip = New C1ZipUtil()
-                unzip.ExpandAllFiles(BlackBoxDiskDrive & "\upgrade\", BlackBoxDiskDrive & "\upgrade\upgrade.zip")
+                If unzip.ExpandAllFiles(BlackBoxDiskDrive & "\upgrade\", BlackBoxDiskDrive & "\upgrade\upgrade.zip") = False Then Throw New System.IO.InvalidDataException()
                 System.IO.File.Delete(BlackBoxDiskDrive & "\upgrade\upgrade.zip")
             Catch ex As Exception
                 MsgBox("The program was unable to unzip the upgrade file.")
