@@ -50,6 +50,8 @@ Public Class Download
             End Try
 
             MsgBox("Upgraded software downloaded to your BlackBox.")
+        Else
+            MsgBox("Unable to clear the upgrade folder on your BlackBox.")
         End If
         End
     End Sub
