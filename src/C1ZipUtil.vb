@@ -18,7 +18,7 @@ Public Class C1ZipUtil
             For i = 0 To oZipFile.Entries.Count - 1
                 strParts = oZipFile.Entries(i).FileName.Split("/"c)
                 iCount = strParts.Length
-                oZipFile.Entries.Extract(i, dstLocation & strParts(iCount - 1))
+                If strParts(iCount - 1) <> "" Then oZipFile.Entries.Extract(i, dstLocation & strParts(iCount - 1))
             Next
             oZipFile.Close()
         Catch

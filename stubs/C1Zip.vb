@@ -47,10 +47,9 @@ Namespace C1.C1Zip
             archive.CreateEntryFromFile(fileName, Path.GetFileName(fileName))
         End Sub
 
-        ' Writes entry index to destinationFile; an entry that is a folder writes nothing.
+        ' Writes entry index to destinationFile.
         Public Sub Extract(ByVal index As Integer, ByVal destinationFile As String)
-            Dim entry As ZipArchiveEntry = archive.Entries(index)
-            If entry.Name <> "" Then entry.ExtractToFile(destinationFile, True)
+            archive.Entries(index).ExtractToFile(destinationFile, True)
         End Sub
     End Class
 

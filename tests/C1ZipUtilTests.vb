@@ -19,6 +19,7 @@ Public Class C1ZipUtilTests
     <Fact>
     Public Sub ExpandAllFilesWritesEachEntryUnderItsOwnName()
         Directory.CreateDirectory(folder & "zipped/sub")
+        Directory.CreateDirectory(folder & "zipped/empty")
         File.WriteAllText(folder & "zipped/top.txt", "top")
         File.WriteAllText(folder & "zipped/sub/inner.txt", "inner")
         ZipFile.CreateFromDirectory(folder & "zipped", folder & "two.zip")
