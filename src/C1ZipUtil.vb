@@ -20,9 +20,10 @@ Public Class C1ZipUtil
                 iCount = strParts.Length
                 If strParts(iCount - 1) <> "" Then oZipFile.Entries.Extract(i, dstLocation & strParts(iCount - 1))
             Next
-            oZipFile.Close()
         Catch
             ExpandAllFiles = False
+        Finally
+            oZipFile.Close()
         End Try
     End Function
     Public Function ExpandFile(ByVal dstFile As String, ByVal srcFile As String) As Boolean
@@ -31,9 +32,10 @@ Public Class C1ZipUtil
         Try
             oZipFile.Open(srcFile)
             oZipFile.Entries.Extract(0, dstFile)
-            oZipFile.Close()
         Catch
             ExpandFile = False
+        Finally
+            oZipFile.Close()
         End Try
     End Function
     Public Function CompressThisFile(ByVal srcFile As String)

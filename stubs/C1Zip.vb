@@ -18,8 +18,9 @@ Namespace C1.C1Zip
             _Entries = New C1ZipEntryCollection(archive)
         End Sub
 
+        ' Does nothing when no file is open.
         Public Sub Close()
-            archive.Dispose()
+            If archive IsNot Nothing Then archive.Dispose()
         End Sub
     End Class
 
