@@ -5,7 +5,7 @@ Class FTPStub
 
     Public Shared Function GetUpgradeZipFile(ByVal foldername As String) As Boolean
         Try
-            Dim myFTP As New EnterpriseDT.Net.Ftp.FTPConnection()
+            Using myFTP As New EnterpriseDT.Net.Ftp.FTPConnection()
 
             With myFTP
                 .ServerAddress = My.Settings.ServerAddress
@@ -26,6 +26,7 @@ Class FTPStub
                 End If
 
             End With
+            End Using
         Catch ex As Exception
             Return False
         End Try

@@ -7,6 +7,7 @@ Namespace EnterpriseDT.Net.Ftp
     End Enum
 
     Public Class FTPConnection
+        Implements IDisposable
         Public Property ServerAddress As String
         Public Property ConnectMode As FTPConnectMode
         Public Property UserName As String
@@ -32,11 +33,16 @@ Namespace EnterpriseDT.Net.Ftp
             End Using
         End Sub
 
+        ' Each request opens and closes its own connection, so none is left open here.
+        Public Sub Dispose() Implements IDisposable.Dispose
+        End Sub
+
         Private Function Request(ByVal remoteFile As String, ByVal method As String) As FtpWebResponse
             Dim ftp As FtpWebRequest = CType(WebRequest.Create("ftp://" & ServerAddress & ":21" & ServerDirectory.TrimEnd("/"c) & "/" & remoteFile), FtpWebRequest)
             ftp.Method = method
             ftp.Credentials = New NetworkCredential(UserName, Password)
             ftp.UsePassive = (ConnectMode <> FTPConnectMode.ACTIVE)
+            ftp.KeepAlive = False
             Return CType(ftp.GetResponse(), FtpWebResponse)
         End Function
     End Class
