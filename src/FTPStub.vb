@@ -7,25 +7,25 @@ Class FTPStub
         Try
             Using myFTP As New EnterpriseDT.Net.Ftp.FTPConnection()
 
-            With myFTP
-                .ServerAddress = My.Settings.ServerAddress
-                .ConnectMode = EnterpriseDT.Net.Ftp.FTPConnectMode.ACTIVE
-                .UserName = "YOUR_FTP_USER"
-                .Password = "YOUR_FTP_PASSWORD"
-                .Connect()
+                With myFTP
+                    .ServerAddress = My.Settings.ServerAddress
+                    .ConnectMode = EnterpriseDT.Net.Ftp.FTPConnectMode.ACTIVE
+                    .UserName = "YOUR_FTP_USER"
+                    .Password = "YOUR_FTP_PASSWORD"
+                    .Connect()
 
-                ' Establish directory specified by foldername
-                .ServerDirectory = foldername
+                    ' Establish directory specified by foldername
+                    .ServerDirectory = foldername
 
-                ' Does the upgrade.zip file exist ?
-                Dim files As String()
-                files = myFTP.GetFiles()
+                    ' Does the upgrade.zip file exist ?
+                    Dim files As String()
+                    files = myFTP.GetFiles()
 
-                If files.Length <> 0 Then
-                    .DownloadFile(BlackBoxDiskDrive & "\upgrade\upgrade.zip", "upgrade.zip")
-                End If
+                    If files.Length <> 0 Then
+                        .DownloadFile(BlackBoxDiskDrive & "\upgrade\upgrade.zip", "upgrade.zip")
+                    End If
 
-            End With
+                End With
             End Using
         Catch ex As Exception
             Return False
